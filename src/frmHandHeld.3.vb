@@ -551,7 +551,7 @@ Partial Public Class frmHandHeld
 
     End Sub
     'Label label on Form
-    Private Sub setLabelTxt(ByVal strText As String, ByVal lbl As Label)
+    Private Sub setLabelTxt(ByVal strText As String, ByVal lbl As System.Windows.Forms.Label)
         If lbl.InvokeRequired Then
             ' Calls itself again on the UI thread, where InvokeRequired is False.
             lbl.Invoke(New setLabelTxtInvoker(AddressOf setLabelTxt), New Object() {strText, lbl})
@@ -577,6 +577,9 @@ Partial Public Class frmHandHeld
             ProgressBar1.ForeColor = Color.Crimson
 
             ProgressBar1.Step = 0
+            For res As Integer = 0 To no - 1
+                list1.Add(Read_Segment_rev11(cmd_ReadSegment31, res, 19200, DeviceAdd, ComPort))
+            Next
 
             Dim BlockDataSegment_Array As New ArrayList
             Dim BlockDataUserSegment_Array As New ArrayList

@@ -63,7 +63,7 @@ Partial Public Class frmHandHeld
 		Dim block_number As String = "List"
 		Dim k As Integer
 		k = 1
-		While k < blockNo
+		While k <= blockNo And readtable.Rows.Count = 0
 			Dim row2 As List(Of String) = New List(Of String)
 			readtable.Rows.Add()
 			For i As Integer = 0 To list.Count - 1
@@ -98,8 +98,8 @@ Partial Public Class frmHandHeld
 					_eyear = Mid(row2(row2.Count - 1), 22, 2)
 
 
-					Dim dtb As New DateTime("20" & _byear, _bmonth, _bdate, _btsec, _btmin, _bthr, CInt(_bDecSec))
-					Dim dte As New DateTime("20" & _eyear, _emonth, _edate, _etsec, _etmin, _ethr, CInt(_eDecSec))
+					Dim dtb As New DateTime(CInt("20" & _byear), CInt(_bmonth), CInt(_bdate), CInt(_btsec), CInt(_btmin), CInt(_bthr), CInt(_bDecSec))
+					Dim dte As New DateTime(CInt("20" & _eyear), CInt(_emonth), CInt(_edate), CInt(_etsec), CInt(_etmin), CInt(_ethr), CInt(_eDecSec))
 
 					readtable.Rows(readtable.Rows.Count - 1)("Block") = k
 					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy hh:mm:ss")
@@ -133,8 +133,8 @@ Partial Public Class frmHandHeld
 					emonth = Mid(row2(row2.Count - 1), 20, 2)
 					eyear = Mid(row2(row2.Count - 1), 22, 2)
 
-					Dim dtb As New DateTime("20" & byear, bmonth, bdate, btsec, btmin, bthr, CInt(bDecSec))
-					Dim dte As New DateTime("20" & eyear, emonth, edate, etsec, etmin, ethr, CInt(eDecSec))
+					Dim dtb As New DateTime(CInt("20" & byear), CInt(bmonth), CInt(bdate), CInt(btsec), CInt(btmin), CInt(bthr), CInt(bDecSec))
+					Dim dte As New DateTime(CInt("20" & eyear), CInt(emonth), CInt(edate), CInt(etsec), CInt(etmin), CInt(ethr), CInt(eDecSec))
 
 					readtable.Rows(readtable.Rows.Count - 1)("Block") = ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))
 					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy hh:mm:ss")
@@ -235,7 +235,7 @@ Partial Public Class frmHandHeld
 			_bmonth = Mid(readdataAry(j), 20, 2)
 			_byear = Mid(readdataAry(j), 22, 2)
 
-			Dim dtb As New DateTime("20" & _byear, _bmonth, _bdate, sec, min, miliSec, CInt(bDecSec))
+			Dim dtb As New DateTime(CInt("20" & _byear), CInt(_bmonth), CInt(_bdate), CInt(sec), CInt(min), CInt(miliSec), CInt(bDecSec))
 
 
 			Dim Day As String = dtb.ToString("dd/MM/yyyy")

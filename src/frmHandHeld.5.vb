@@ -415,7 +415,7 @@ Partial Public Class frmHandHeld
                 sfdTheFile.OverwritePrompt = True
                 ' The default name is "Data Records_On_<day>_<month name>_<year>", with the month
                 ' name in the current culture.
-                sfdTheFile.FileName = "Data Records_On_" & Day(Date.Today) & "_" & Date.Today.ToString("MMMM") & "_" & Year(Date.Today)
+                sfdTheFile.FileName = "Data Records_On_" & DateAndTime.Day(Date.Today) & "_" & Date.Today.ToString("MMMM") & "_" & Year(Date.Today)
 
                 sfdTheFile.DefaultExt = ".xls"
                 sfdTheFile.Filter = "Excel Workbook(.xls)|"

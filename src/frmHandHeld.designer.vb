@@ -174,6 +174,7 @@ Partial Class frmHandHeld
         Me.cmb_tCL1.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmb_tCL1.FormattingEnabled = True
         Me.cmb_tCL1.IntegralHeight = False
+        Me.cmb_tCL1.Items.AddRange(New Object() {"Off", "0.01 s", "0.05 s", "0.25 s", "1 s", "5 s", "25 s", "Auto"})
         Me.cmb_tCL1.Location = New System.Drawing.Point(101, 55)
         Me.cmb_tCL1.Margin = New System.Windows.Forms.Padding(0)
         Me.cmb_tCL1.Name = "cmb_tCL1"

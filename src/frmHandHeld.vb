@@ -98,14 +98,6 @@ Partial Public Class frmHandHeld
     Dim ToolStripComboMode As Integer
     Dim mode As Integer
     Dim SplitData_apart_spot() As String
-    Dim FirstClr2 As Integer
-    Dim FirstClr3 As Integer
-    Dim SecondClr1 As Integer
-    Dim SecondClr2 As Integer
-    Dim SecondClr3 As Integer
-    Dim ThirdClr1 As Integer
-    Dim ThirdClr2 As Integer
-    Dim ThirdClr3 As Integer
 
 #Region "ComPort"
     Dim startIndex As Integer
