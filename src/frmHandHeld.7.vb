@@ -106,11 +106,15 @@ Partial Public Class frmHandHeld
         Thread.Sleep(500)
     End Sub
 
+    ''' <summary>
+    ''' Each Write_*_Segment writes its value, clears its flag and returns the BW1 loop to reading
+    ''' once no other write is queued.
+    ''' </summary>
     Private Sub Write_Emissivity_Segment()
         WriteSucessful = CheckAcknowledgement(Send_Command("WR0201" & Items & HexWord(CInt(txt_emiss.Value * 1000)), BaudRate, DeviceAdd, ComPort))
         If Not WriteSucessful Then View_Port_Or_ErrorCode_Message()
         Flag_Write_Emissivity = False
-        Flag_Read = True
+        Flag_Read = Not (Flag_Write_Emissivity Or Flag_Write_Unit Or Flag_Write_tCL)
     End Sub
 
     Private Sub Write_Unit_Segment()
@@ -122,14 +126,14 @@ Partial Public Class frmHandHeld
             View_Port_Or_ErrorCode_Message()
         End If
         Flag_Write_Unit = False
-        Flag_Read = True
+        Flag_Read = Not (Flag_Write_Emissivity Or Flag_Write_Unit Or Flag_Write_tCL)
     End Sub
 
     Private Sub Write_tCL_Segment()
         WriteSucessful = CheckAcknowledgement(Send_Command("WR0203" & Items & HexWord(Get_Index_Value_From_tCL()), BaudRate, DeviceAdd, ComPort))
         If Not WriteSucessful Then View_Port_Or_ErrorCode_Message()
         Flag_Write_tCL = False
-        Flag_Read = True
+        Flag_Read = Not (Flag_Write_Emissivity Or Flag_Write_Unit Or Flag_Write_tCL)
     End Sub
 
     ''' <summary>Writing 0 events to segment 1E empties the device's event memory.</summary>
