@@ -21,20 +21,14 @@ Public Class EventMemoryTests
 
     <Fact>
     Public Sub ShowEventsListsEachBlockWithItsTimesAndCount()
-        Using rig As New Rig(TwoBlocks)
-            rig.Connect()
-            rig.Form.rdShowEvents.PerformClick()
-            Assert.Equal({"1|25/03/2026 09:15:00|25/03/2026 09:15:02|3", "2|03/04/2026 10:02:10|03/04/2026 10:02:11|2"}, Rows(rig.Form.DataGridView2))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ShowEventsListsASingleBlock()
-        Using rig As New Rig(OneBlock)
-            rig.Connect()
-            rig.Form.rdShowEvents.PerformClick()
-            Assert.Equal({"1|25/03/2026 09:15:00|25/03/2026 09:15:02|3"}, Rows(rig.Form.DataGridView2))
-        End Using
+        Dim blocks As String() = {"1|25/03/2026 09:15:00|25/03/2026 09:15:02|3", "2|03/04/2026 10:02:10|03/04/2026 10:02:11|2"}
+        For Each count As Integer In {1, 2}
+            Using rig As New Rig(If(count = 1, OneBlock, TwoBlocks))
+                rig.Connect()
+                rig.Form.rdShowEvents.PerformClick()
+                Assert.Equal(blocks.Take(count), Rows(rig.Form.DataGridView2))
+            End Using
+        Next
     End Sub
 
     <Fact>
