@@ -32,9 +32,8 @@ Partial Public Class frmHandHeld
             'store Tmin and Tmax in segment buffer in Array 
             Data_Array(0) = Convert.ToString(Data_Array(0) - 273)
             Data_Array(1) = Convert.ToString(Data_Array(1) - 273)
-            ' Only Unit_Array(0) is checked, so the unit of the first entry decides the conversion
-            ' for whichever device DeviceAdd points at.
-            If Unit_Array(0) = deg + Unit_F Then ' convert to F 
+            ' The unit of the device at DevIndx decides the conversion.
+            If Unit_Array(DevIndx) = deg + Unit_F Then ' convert to F 
                 ' °F = °C × 1.8 + 32, rounded by CInt. For example, 1000 °C gives 1832 and −20 °C
                 ' gives −4.
                 Data_Array(1) = CInt((Data_Array(1) * 1.8) + 32)
@@ -43,7 +42,7 @@ Partial Public Class frmHandHeld
                 T_Min_MaxArray(0) = txt_basicrange
                 ' Element 1 is the lower limit and element 0 the upper, so the text reads
                 ' "min…max", e.g. "0°C...1000°C".
-                T_Min_MaxArray(1) = Data_Array(1) & Unit_Array(0) & "..." & Data_Array(0) & Unit_Array(0)
+                T_Min_MaxArray(1) = Data_Array(1) & Unit_Array(DevIndx) & "..." & Data_Array(0) & Unit_Array(DevIndx)
                 ' This runs on the BW1 worker thread, so the text is posted to the UI thread with
                 ' BeginInvoke. The worker does not wait for it.
                 txt_basicrange.BeginInvoke(New SetControlTextInvoker(AddressOf SetText_lbl), T_Min_MaxArray)
@@ -53,7 +52,7 @@ Partial Public Class frmHandHeld
 
                 ' Array for Min and MAx in basic range 
                 T_Min_MaxArray(0) = txt_basicrange
-                T_Min_MaxArray(1) = Data_Array(1) & Unit_Array(0) & "..." & Data_Array(0) & Unit_Array(0)
+                T_Min_MaxArray(1) = Data_Array(1) & Unit_Array(DevIndx) & "..." & Data_Array(0) & Unit_Array(DevIndx)
                 txt_basicrange.BeginInvoke(New SetControlTextInvoker(AddressOf SetText_lbl), T_Min_MaxArray)
                 basicRangeMin = Data_Array(1) - 1
             End If
@@ -243,8 +242,8 @@ Partial Public Class frmHandHeld
 
 
         End If
-        If BW1.IsBusy = False Then BW1.RunWorkerAsync()
         BW1_start = True
+        If BW1.IsBusy = False Then BW1.RunWorkerAsync()
     End Sub
     Private Sub txt_emiss_LostFocus(sender As Object, e As EventArgs) Handles txt_emiss.LostFocus
         ' color4 must hold three values from 0 to 255, otherwise FromArgb throws
@@ -255,8 +254,8 @@ Partial Public Class frmHandHeld
         ' An emissivity write is queued on every focus loss, even when the value has not changed.
         Flag_Write_Emissivity = True
 
-        If BW1.IsBusy = False Then BW1.RunWorkerAsync()
         BW1_start = True
+        If BW1.IsBusy = False Then BW1.RunWorkerAsync()
 
     End Sub
     Private Sub View_Port_Or_ErrorCode_Message()
@@ -468,15 +467,15 @@ Partial Public Class frmHandHeld
         Flag_Read = 0
         Flag_Write_Response = 1
 
-        If BW1.IsBusy = 0 Then BW1.RunWorkerAsync()
         BW1_start = 1
+        If BW1.IsBusy = 0 Then BW1.RunWorkerAsync()
     End Sub
     Private Sub cmb_tCL1_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmb_tCL1.SelectionChangeCommitted
         Flag_Read = 0
         Flag_Write_tCL = 1
 
-        If BW1.IsBusy = 0 Then BW1.RunWorkerAsync()
         BW1_start = 1
+        If BW1.IsBusy = 0 Then BW1.RunWorkerAsync()
     End Sub
     Private Sub cmbAddress_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAddress.SelectionChangeCommitted
         Dim indx As Integer
@@ -488,7 +487,7 @@ Partial Public Class frmHandHeld
             If cmbAddress.Text = ConnectedAddArrayList(indx) Then
 
                 MsgBox("Device Already connected", MsgBoxStyle.Exclamation, Me.Text)
-
+                AddFlag = True
                 Exit For
             Else
                 AddFlag = False
@@ -656,10 +655,10 @@ Partial Public Class frmHandHeld
                 ' catches.
                 Dim dateAndTime As DateTime = New DateTime(CInt("20" & tempTime), CInt(year), CInt(month), CInt(sec), CInt(min), CInt(hr), CInt(eveIndx))
                 Dim date1 As String = dateAndTime.ToString("dd/MM/yyyy")
-                ' "hh" is a 12-hour clock with no AM/PM marker. The "/" in the date format becomes
-                ' the current culture's date separator.
-                Dim time As String = dateAndTime.ToString("hh:mm:ss")
-                Dim timeGraph As String = dateAndTime.ToString("hh:mm:ss.fff")
+                ' "HH" is the 24-hour clock. The "/" in the date format becomes the current
+                ' culture's date separator.
+                Dim time As String = dateAndTime.ToString("HH:mm:ss")
+                Dim timeGraph As String = dateAndTime.ToString("HH:mm:ss.fff")
 
                 ' Fields are joined with "*". The trailing "*" makes Split return an empty seventh
                 ' element, so arr(0) to arr(5) are the fields.

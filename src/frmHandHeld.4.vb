@@ -25,9 +25,8 @@ Partial Public Class frmHandHeld
 		' = res + 1 also throws once it passes Maximum.
 		ProgressBar1.Maximum = lblNofEvents.Text
 		ProgressBar1.ForeColor = Color.Crimson
-		' Step is 0, so PerformStep does not move the bar. Value is set to res + 1 only after
-		' drawing, so the drawn percentage lags by one record: after the fifth of 10 is read, 40%
-		' is drawn.
+		' Step is 0, so PerformStep does not move the bar. Value is set to res + 1 after drawing,
+		' and the drawn percentage counts the record just read: after the fifth of 10, 50% is drawn.
 		ProgressBar1.Step = 0
 		Dim readdataAry As New ArrayList
 		Dim ListofBlockNo As New ArrayList
@@ -36,8 +35,10 @@ Partial Public Class frmHandHeld
 		For res As Integer = 0 To CInt(NoOfEvents_Array(0)) - 1
 			Dim outstring As String = Read_Segment_rev11(cmd_ReadSegment31, res, 19200, DeviceAdd, ComPort)
 			ProgressBar1.PerformStep()
-			Dim progressPercent As Integer = CInt(Fix(ProgressBar1.Value / ProgressBar1.Maximum * 100))
-			ProgressBar1.CreateGraphics().DrawString(progressPercent.ToString() + "%", New System.Drawing.Font("Arial", CType(8.25, Single), System.Drawing.FontStyle.Regular), System.Drawing.Brushes.Black, New PointF(ProgressBar1.Width / 2 - 10, ProgressBar1.Height / 2 - 7))
+			Dim progressPercent As Integer = CInt(Fix((res + 1) / ProgressBar1.Maximum * 100))
+			Using progressGraphics As Graphics = ProgressBar1.CreateGraphics(), progressFont As New System.Drawing.Font("Arial", CType(8.25, Single), System.Drawing.FontStyle.Regular)
+				progressGraphics.DrawString(progressPercent.ToString() + "%", progressFont, System.Drawing.Brushes.Black, New PointF(ProgressBar1.Width / 2 - 10, ProgressBar1.Height / 2 - 7))
+			End Using
 			ProgressBar1.Value = res + 1
 
 			list.Add(outstring)
@@ -63,13 +64,15 @@ Partial Public Class frmHandHeld
 		Dim block_number As String = "List"
 		Dim k As Integer
 		k = 1
+		' The first block is the first record's, which need not be block 1.
+		If blockNo > 0 Then k = ConvertHexadecimalToDecimal((Mid(list(0), 26, 4)))
 		While k <= blockNo And readtable.Rows.Count = 0
 			Dim row2 As List(Of String) = New List(Of String)
 			readtable.Rows.Add()
 			For i As Integer = 0 To list.Count - 1
 				' A record of block k extends row2 and rewrites the newest table row with row2's
 				' first and last times and its count. A record of any other block starts a fresh
-				' row2 and a new row, and moves k on by one.
+				' row2 and a new row, and k becomes its block.
 				If CDbl(ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))) = k Then
 					Debug.Print(list(i))
 					row2.Add(list(i))
@@ -102,8 +105,8 @@ Partial Public Class frmHandHeld
 					Dim dte As New DateTime(CInt("20" & _eyear), CInt(_emonth), CInt(_edate), CInt(_etsec), CInt(_etmin), CInt(_ethr), CInt(_eDecSec))
 
 					readtable.Rows(readtable.Rows.Count - 1)("Block") = k
-					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy hh:mm:ss")
-					readtable.Rows(readtable.Rows.Count - 1)("End Time") = dte.ToString("dd/MM/yyyy hh:mm:ss")
+					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy HH:mm:ss")
+					readtable.Rows(readtable.Rows.Count - 1)("End Time") = dte.ToString("dd/MM/yyyy HH:mm:ss")
 					readtable.Rows(readtable.Rows.Count - 1)("No Of Events") = row2.Count
 
 				Else
@@ -137,11 +140,11 @@ Partial Public Class frmHandHeld
 					Dim dte As New DateTime(CInt("20" & eyear), CInt(emonth), CInt(edate), CInt(etsec), CInt(etmin), CInt(ethr), CInt(eDecSec))
 
 					readtable.Rows(readtable.Rows.Count - 1)("Block") = ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))
-					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy hh:mm:ss")
-					readtable.Rows(readtable.Rows.Count - 1)("End Time") = dte.ToString("dd/MM/yyyy hh:mm:ss")
+					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy HH:mm:ss")
+					readtable.Rows(readtable.Rows.Count - 1)("End Time") = dte.ToString("dd/MM/yyyy HH:mm:ss")
 					readtable.Rows(readtable.Rows.Count - 1)("No Of Events") = row2.Count
 
-					k = CInt(k) + 1
+					k = ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))
 				End If
 
 			Next
@@ -217,7 +220,7 @@ Partial Public Class frmHandHeld
 			' temperature shown as 0.
 			If Val(HD_PV) > 0 Then
 				If Not Flag_PortErr_PyrometerErrCode Then
-					If Unit_Array(0) = deg + Unit_F Then
+					If Unit_Array(DevIndx) = deg + Unit_F Then
 						c = CInt(HD_PV * (9 / 5) + 32)
 					Else
 						c = CDbl(HD_PV)
@@ -239,8 +242,8 @@ Partial Public Class frmHandHeld
 
 
 			Dim Day As String = dtb.ToString("dd/MM/yyyy")
-			Dim time As String = dtb.ToString("hh:mm:ss")
-			Dim timeforgraph As String = dtb.ToString("hh:mm:ss.fff")
+			Dim time As String = dtb.ToString("HH:mm:ss")
+			Dim timeforgraph As String = dtb.ToString("HH:mm:ss.fff")
 
 			' Fields are joined with "*" in the order number, date, time, temperature, emissivity.
 			' The table and the graph split on "*" and rely on this order. The graph copy keeps
@@ -389,8 +392,8 @@ Partial Public Class frmHandHeld
 
 				Next
 
-				' If the dialog is cancelled the path stays empty and the StreamWriter constructor
-				' throws. The empty Catch then ends the export with no file and no message.
+				' A cancelled dialog ends the export with no file and no message. Any error while
+				' writing is shown.
 				Using dialog As SaveFileDialog = New SaveFileDialog()
 					dialog.Title = "Save As" ' your desired title of the dialog
 					dialog.OverwritePrompt = True
@@ -399,6 +402,8 @@ Partial Public Class frmHandHeld
 					' after the user press save this code will write the info to the file
 					If dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 						userfilename = dialog.FileName
+					Else
+						Exit Try
 					End If
 				End Using
 
@@ -433,6 +438,7 @@ Partial Public Class frmHandHeld
 				MsgBox("Data Exported In Excel File")
 
 			Catch ex As Exception
+				MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
 			End Try
 		End If
 		' The radio button is cleared whether or not the export ran.

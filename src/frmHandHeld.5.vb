@@ -15,8 +15,8 @@ Partial Public Class frmHandHeld
 
 
     ''' <summary>
-    ''' A reply starting with Chr(strSTX) returns True. Any other first character, or empty input,
-    ''' returns False.
+    ''' A reply starting with Chr(strSTX) returns True when ETX sits third from its end (STX, data,
+    ''' ETX, two checksum characters). Any other first character, or empty input, returns False.
     ''' </summary>
     Public Function CheckRecdString(ByVal strRecdStr) As Boolean
 
@@ -29,8 +29,7 @@ Partial Public Class frmHandHeld
         strNAK = 15 '15
 
         If Mid(strRecdStr, 1, 1) = Chr(strSTX) Then
-            CheckRecdString = (Mid(strRecdStr, Len(strRecdStr) - 3, 1) = Chr(strETX))
-            CheckRecdString = True
+            CheckRecdString = (Mid(strRecdStr, Len(strRecdStr) - 2, 1) = Chr(strETX))
 
         ElseIf Mid(strRecdStr, 1, 1) = Chr(strNAK) Then
             Exit Function
@@ -186,7 +185,7 @@ Partial Public Class frmHandHeld
             If adMinV > 0 Then
                 adMinV = adMinV - 100
             Else
-                adMinV = adMinV + 100
+                adMinV = adMinV - 100
             End If
 
             .YAxis.Scale.Min = adMinV
@@ -194,7 +193,7 @@ Partial Public Class frmHandHeld
             If adMaxV > 0 Then
                 adMaxV = adMaxV + 50
             Else
-                adMaxV = adMaxV - 50
+                adMaxV = adMaxV + 50
             End If
             .YAxis.Scale.Max = adMaxV
 
@@ -230,6 +229,7 @@ Partial Public Class frmHandHeld
             .Scale.FormatAuto = True
 
         End With
+        zg_recordview.AxisChange()
         zg_recordview.Invalidate()
        
     End Sub
@@ -406,7 +406,7 @@ Partial Public Class frmHandHeld
                 dtSample.Rows.Add()
                 For j As Integer = 0 To ListView1.Columns.Count - 1
                     ' Every item needs a subitem for each column. Otherwise the exception is
-                    ' caught below and nothing is exported.
+                    ' caught and shown below, and nothing is exported.
                     dtSample.Rows(dtSample.Rows.Count - 1)(ListView1.Columns(j).Index) = ListView1.Items(i).SubItems(j).Text
                 Next
             Next
@@ -422,11 +422,12 @@ Partial Public Class frmHandHeld
                 sfdTheFile.AddExtension = True
                 If (sfdTheFile.ShowDialog() = DialogResult.OK) Then
                     fileName = sfdTheFile.FileName
+                Else
+                    Exit Try
                 End If
 
             End Using
-            ' If the dialog was cancelled, fileName is still empty, the constructor throws, and
-            ' the empty Catch ends the export without a message.
+            ' A cancelled dialog ends the export without a file or a message.
             Dim objSW As StreamWriter = New StreamWriter(fileName)
             objSW.WriteLine() 'Don't remove this dummy line.Write starts from 2nd row onwards.
             'Column Names
@@ -454,7 +455,7 @@ Partial Public Class frmHandHeld
             MsgBox("Data Exported In Excel File")
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         Finally
 
         End Try

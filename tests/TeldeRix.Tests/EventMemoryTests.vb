@@ -4,9 +4,11 @@ Public Class EventMemoryTests
         "event 1 25.03.2026 09:15:00.250 812 0.950" & vbLf &
         "event 1 25.03.2026 09:15:01.500 845 0.950" & vbLf &
         "event 1 25.03.2026 09:15:02.750 871 0.950" & vbLf
-    Private Const TwoBlocks As String = OneBlock &
-        "event 2 03.04.2026 10:02:10.000 1012 0.880" & vbLf &
-        "event 2 03.04.2026 10:02:11.125 1030 0.880" & vbLf
+    ''' <summary>Block numbers need not start at 1 or follow on; its times are in the afternoon.</summary>
+    Private Const Block3 As String =
+        "event 3 03.04.2026 14:02:10.000 1012 0.880" & vbLf &
+        "event 3 03.04.2026 14:02:11.125 1030 0.880" & vbLf
+    Private Const TwoBlocks As String = OneBlock & Block3
 
     ''' <summary>The grid's rows, but for the empty row for new entries, each as its cells joined by "|".</summary>
     Private Shared Function Rows(ByVal grid As DataGridView) As String()
@@ -21,12 +23,13 @@ Public Class EventMemoryTests
 
     <Fact>
     Public Sub ShowEventsListsEachBlockWithItsTimesAndCount()
-        Dim blocks As String() = {"1|25/03/2026 09:15:00|25/03/2026 09:15:02|3", "2|03/04/2026 10:02:10|03/04/2026 10:02:11|2"}
-        For Each count As Integer In {1, 2}
-            Using rig As New Rig(If(count = 1, OneBlock, TwoBlocks))
+        Dim rowOfBlock1 As String = "1|25/03/2026 09:15:00|25/03/2026 09:15:02|3"
+        Dim rowOfBlock3 As String = "3|03/04/2026 14:02:10|03/04/2026 14:02:11|2"
+        For Each memoryAndRows As Tuple(Of String, String()) In {Tuple.Create(OneBlock, {rowOfBlock1}), Tuple.Create(TwoBlocks, {rowOfBlock1, rowOfBlock3}), Tuple.Create(ParameterTests.Parameters & Block3, {rowOfBlock3})}
+            Using rig As New Rig(memoryAndRows.Item1)
                 rig.Connect()
                 rig.Form.rdShowEvents.PerformClick()
-                Assert.Equal(blocks.Take(count), Rows(rig.Form.DataGridView2))
+                Assert.Equal(memoryAndRows.Item2, Rows(rig.Form.DataGridView2))
             End Using
         Next
     End Sub
@@ -37,12 +40,13 @@ Public Class EventMemoryTests
             rig.Connect()
             With rig.Form
                 ShowBlock(rig.Form, 1)
-                Assert.Equal({"1|03/04/2026|10:02:10|1854|0.88", "2|03/04/2026|10:02:11|1886|0.88"}, Rows(.DataGridView1))
+                Assert.Equal({"1|03/04/2026|14:02:10|1854|0.88", "2|03/04/2026|14:02:11|1886|0.88"}, Rows(.DataGridView1))
                 .rdShowGraph.PerformClick()
                 Assert.True(.zg_recordview.Visible)
                 Dim points As ZedGraph.IPointList = .zg_recordview.GraphPane.CurveList(0).Points
                 Assert.Equal({1854.0, 1886.0}, Enumerable.Range(0, points.Count).Select(Function(i) points(i).Y))
                 Assert.Equal(1.125, (points(1).X - points(0).X) * 86400, 3)
+                Assert.Equal("14:02:10", Date.FromOADate(points(0).X).ToString("HH:mm:ss"))
                 .rdBack.PerformClick()
                 Assert.True(.DataGridView1.Visible And Not .zg_recordview.Visible)
                 .rdShowData.PerformClick()
@@ -62,16 +66,16 @@ Public Class EventMemoryTests
                 rig.SaveAs = rig.PathOf("block.xls")
                 .rdSaveEvents.PerformClick()
                 Assert.Equal({"      SR.NO" & vbTab & "            DATE" & vbTab & "            TIME" & vbTab & "    TEMPERATURE" & vbTab & "    EMMISSIVITY" & vbTab,
-                              "1" & vbTab & "03/04/2026" & vbTab & "10:02:10" & vbTab & "1012" & vbTab & "0.88" & vbTab,
-                              "2" & vbTab & "03/04/2026" & vbTab & "10:02:11" & vbTab & "1030" & vbTab & "0.88" & vbTab}, File.ReadAllLines(rig.PathOf("block.xls")))
+                              "1" & vbTab & "03/04/2026" & vbTab & "14:02:10" & vbTab & "1012" & vbTab & "0.88" & vbTab,
+                              "2" & vbTab & "03/04/2026" & vbTab & "14:02:11" & vbTab & "1030" & vbTab & "0.88" & vbTab}, File.ReadAllLines(rig.PathOf("block.xls")))
                 rig.SaveAs = rig.PathOf("all.xls")
                 .rdSaveallEvents.PerformClick()
                 Assert.Equal({"", "S/NO." & vbTab & "BLOCK NO." & vbTab & "DATE" & vbTab & "TIME" & vbTab & "TEMPERATURE" & vbTab & "EMISSIVITY" & vbTab,
                               "1" & vbTab & "1" & vbTab & "25/03/2026" & vbTab & "09:15:00" & vbTab & "812" & vbTab & "0.95" & vbTab,
                               "2" & vbTab & "1" & vbTab & "25/03/2026" & vbTab & "09:15:01" & vbTab & "845" & vbTab & "0.95" & vbTab,
                               "3" & vbTab & "1" & vbTab & "25/03/2026" & vbTab & "09:15:02" & vbTab & "871" & vbTab & "0.95" & vbTab,
-                              "4" & vbTab & "2" & vbTab & "03/04/2026" & vbTab & "10:02:10" & vbTab & "1012" & vbTab & "0.88" & vbTab,
-                              "5" & vbTab & "2" & vbTab & "03/04/2026" & vbTab & "10:02:11" & vbTab & "1030" & vbTab & "0.88" & vbTab}, File.ReadAllLines(rig.PathOf("all.xls")))
+                              "4" & vbTab & "3" & vbTab & "03/04/2026" & vbTab & "14:02:10" & vbTab & "1012" & vbTab & "0.88" & vbTab,
+                              "5" & vbTab & "3" & vbTab & "03/04/2026" & vbTab & "14:02:11" & vbTab & "1030" & vbTab & "0.88" & vbTab}, File.ReadAllLines(rig.PathOf("all.xls")))
                 Assert.Equal({"Data Exported In Excel File", "Data Exported In Excel File"}, rig.Messages)
             End With
         End Using

@@ -121,7 +121,11 @@ Friend NotInheritable Class Rig
         WaitFor(Function() Not Form.BW1.IsBusy, "the end of the BW1 loop")
         Form.Dispose()
         For Each running As Process In Processes
-            If Not running.HasExited Then running.Kill()
+            Try
+                If Not running.HasExited Then running.Kill()
+            Catch ex As System.ComponentModel.Win32Exception When running.HasExited
+                ' socat may end by itself once the form has closed its end of the pair.
+            End Try
             running.WaitForExit()
         Next
         If File.Exists(Port) Then File.Delete(Port)
