@@ -182,19 +182,11 @@ Partial Public Class frmHandHeld
 
 
             adMinV = GetMin(ChMin_Array)
-            If adMinV > 0 Then
-                adMinV = adMinV - 100
-            Else
-                adMinV = adMinV - 100
-            End If
+            adMinV = adMinV - 100
 
             .YAxis.Scale.Min = adMinV
             adMaxV = GetMax(ChMax_Array)
-            If adMaxV > 0 Then
-                adMaxV = adMaxV + 50
-            Else
-                adMaxV = adMaxV + 50
-            End If
+            adMaxV = adMaxV + 50
             .YAxis.Scale.Max = adMaxV
 
         End With
