@@ -44,7 +44,7 @@ Partial Public Class frmHandHeld
     ''' <summary>
     ''' Each name has its own As New, so each one is a separate empty list.
     ''' </summary>
-    Private list As New List(Of String), list1 As New List(Of String), list2 As New List(Of String), list3 As New List(Of String)
+    Private EventRecords As New List(Of String), AllEventRecords As New List(Of String), list2 As New List(Of String), list3 As New List(Of String)
     Private list4 As New List(Of String), list5 As New List(Of String), list6 As New List(Of String), list7 As New List(Of String)
 
     Private OffLineFile As String = ""

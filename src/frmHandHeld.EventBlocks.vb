@@ -31,7 +31,7 @@ Partial Public Class frmHandHeld
 		Dim readdataAry As New ArrayList
 		Dim ListofBlockNo As New ArrayList
 		' NoOfEvents_Array(0) sets how many segments are read, as indexes 0 to N-1 at 19200 baud.
-		' Each reply is appended to list, which readBlockWise later filters by block.
+		' Each reply is appended to EventRecords, which readBlockWise later filters by block.
 		For res As Integer = 0 To CInt(NoOfEvents_Array(0)) - 1
 			Dim outstring As String = Read_Segment_rev11(cmd_ReadSegment31, res, 19200, DeviceAdd, ComPort)
 			ProgressBar1.PerformStep()
@@ -41,7 +41,7 @@ Partial Public Class frmHandHeld
 			End Using
 			ProgressBar1.Value = res + 1
 
-			list.Add(outstring)
+			EventRecords.Add(outstring)
 		Next
 
 		Dim readtable As DataTable
@@ -49,8 +49,8 @@ Partial Public Class frmHandHeld
 		' Characters 26 to 29 of the last record, read as hex, give blockNo. A value of 0 or less
 		' leaves blockNo at 0, so the While loop is skipped and the table stays empty. The list
 		' must hold at least one record or this index fails.
-		If ConvertHexadecimalToDecimal((Mid(list(list.Count - 1), 26, 4))) > 0 Then
-			blockNo = ConvertHexadecimalToDecimal((Mid(list(list.Count - 1), 26, 4)))
+		If ConvertHexadecimalToDecimal((Mid(EventRecords(EventRecords.Count - 1), 26, 4))) > 0 Then
+			blockNo = ConvertHexadecimalToDecimal((Mid(EventRecords(EventRecords.Count - 1), 26, 4)))
 		End If
 
 		readtable = New DataTable
@@ -65,24 +65,24 @@ Partial Public Class frmHandHeld
 		Dim k As Integer
 		k = 1
 		' The first block is the first record's, which need not be block 1.
-		If blockNo > 0 Then k = ConvertHexadecimalToDecimal((Mid(list(0), 26, 4)))
+		If blockNo > 0 Then k = ConvertHexadecimalToDecimal((Mid(EventRecords(0), 26, 4)))
 		While k <= blockNo And readtable.Rows.Count = 0
 			Dim row2 As List(Of String) = New List(Of String)
 			readtable.Rows.Add()
-			For i As Integer = 0 To list.Count - 1
+			For i As Integer = 0 To EventRecords.Count - 1
 				' A record of block k extends row2 and rewrites the newest table row with row2's
 				' first and last times and its count. A record of any other block starts a fresh
 				' row2 and a new row, and k becomes its block.
-				If CDbl(ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))) = k Then
-					Debug.Print(list(i))
-					row2.Add(list(i))
+				If CDbl(ConvertHexadecimalToDecimal((Mid(EventRecords(i), 26, 4)))) = k Then
+					Debug.Print(EventRecords(i))
+					row2.Add(EventRecords(i))
 
 
-					Dim _btsec, _btmin, _bthr, _bDecSec, _bdate, _bmonth, _byear, _etsec, _etmin, _ethr, _eDecSec, _edate, _emonth, _eyear As String
+					Dim _bthr, _btmin, _btsec, _bDecSec, _bdate, _bmonth, _byear, _ethr, _etmin, _etsec, _eDecSec, _edate, _emonth, _eyear As String
 
-					_btsec = Mid(row2(0), 14, 2)
+					_bthr = Mid(row2(0), 14, 2)
 					_btmin = Mid(row2(0), 16, 2)
-					_bthr = Mid(row2(0), 24, 2)
+					_btsec = Mid(row2(0), 24, 2)
 					_bDecSec = ConvertHexadecimalToDecimal(Mid(row2(0), 30, 4))
 
 
@@ -90,9 +90,9 @@ Partial Public Class frmHandHeld
 					_bmonth = Mid(row2(0), 20, 2)
 					_byear = Mid(row2(0), 22, 2)
 
-					_etsec = Mid(row2(row2.Count - 1), 14, 2)
+					_ethr = Mid(row2(row2.Count - 1), 14, 2)
 					_etmin = Mid(row2(row2.Count - 1), 16, 2)
-					_ethr = Mid(row2(row2.Count - 1), 24, 2)
+					_etsec = Mid(row2(row2.Count - 1), 24, 2)
 					_eDecSec = ConvertHexadecimalToDecimal(Mid(row2(row2.Count - 1), 30, 4))
 
 
@@ -101,8 +101,8 @@ Partial Public Class frmHandHeld
 					_eyear = Mid(row2(row2.Count - 1), 22, 2)
 
 
-					Dim dtb As New DateTime(CInt("20" & _byear), CInt(_bmonth), CInt(_bdate), CInt(_btsec), CInt(_btmin), CInt(_bthr), CInt(_bDecSec))
-					Dim dte As New DateTime(CInt("20" & _eyear), CInt(_emonth), CInt(_edate), CInt(_etsec), CInt(_etmin), CInt(_ethr), CInt(_eDecSec))
+					Dim dtb As New DateTime(CInt("20" & _byear), CInt(_bmonth), CInt(_bdate), CInt(_bthr), CInt(_btmin), CInt(_btsec), CInt(_bDecSec))
+					Dim dte As New DateTime(CInt("20" & _eyear), CInt(_emonth), CInt(_edate), CInt(_ethr), CInt(_etmin), CInt(_etsec), CInt(_eDecSec))
 
 					readtable.Rows(readtable.Rows.Count - 1)("Block") = k
 					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy HH:mm:ss")
@@ -111,14 +111,14 @@ Partial Public Class frmHandHeld
 
 				Else
 					row2 = New List(Of String)
-					row2.Add(list(i))
+					row2.Add(EventRecords(i))
 					readtable.Rows.Add()
 
-					Dim btsec, btmin, bthr, bDecSec, bdate, bmonth, byear, etsec, etmin, ethr, eDecSec, edate, emonth, eyear As String
+					Dim bthr, btmin, btsec, bDecSec, bdate, bmonth, byear, ethr, etmin, etsec, eDecSec, edate, emonth, eyear As String
 
-					btsec = Mid(row2(0), 14, 2)
+					bthr = Mid(row2(0), 14, 2)
 					btmin = Mid(row2(0), 16, 2)
-					bthr = Mid(row2(0), 24, 2)
+					btsec = Mid(row2(0), 24, 2)
 					bDecSec = ConvertHexadecimalToDecimal(Mid(row2(0), 30, 4))
 
 
@@ -126,9 +126,9 @@ Partial Public Class frmHandHeld
 					bmonth = Mid(row2(0), 20, 2)
 					byear = Mid(row2(0), 22, 2)
 
-					etsec = Mid(row2(row2.Count - 1), 14, 2)
+					ethr = Mid(row2(row2.Count - 1), 14, 2)
 					etmin = Mid(row2(row2.Count - 1), 16, 2)
-					ethr = Mid(row2(row2.Count - 1), 24, 2)
+					etsec = Mid(row2(row2.Count - 1), 24, 2)
 					eDecSec = ConvertHexadecimalToDecimal(Mid(row2(row2.Count - 1), 30, 4))
 
 
@@ -136,15 +136,15 @@ Partial Public Class frmHandHeld
 					emonth = Mid(row2(row2.Count - 1), 20, 2)
 					eyear = Mid(row2(row2.Count - 1), 22, 2)
 
-					Dim dtb As New DateTime(CInt("20" & byear), CInt(bmonth), CInt(bdate), CInt(btsec), CInt(btmin), CInt(bthr), CInt(bDecSec))
-					Dim dte As New DateTime(CInt("20" & eyear), CInt(emonth), CInt(edate), CInt(etsec), CInt(etmin), CInt(ethr), CInt(eDecSec))
+					Dim dtb As New DateTime(CInt("20" & byear), CInt(bmonth), CInt(bdate), CInt(bthr), CInt(btmin), CInt(btsec), CInt(bDecSec))
+					Dim dte As New DateTime(CInt("20" & eyear), CInt(emonth), CInt(edate), CInt(ethr), CInt(etmin), CInt(etsec), CInt(eDecSec))
 
-					readtable.Rows(readtable.Rows.Count - 1)("Block") = ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))
+					readtable.Rows(readtable.Rows.Count - 1)("Block") = ConvertHexadecimalToDecimal((Mid(EventRecords(i), 26, 4)))
 					readtable.Rows(readtable.Rows.Count - 1)("Start Time") = dtb.ToString("dd/MM/yyyy HH:mm:ss")
 					readtable.Rows(readtable.Rows.Count - 1)("End Time") = dte.ToString("dd/MM/yyyy HH:mm:ss")
 					readtable.Rows(readtable.Rows.Count - 1)("No Of Events") = row2.Count
 
-					k = ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))
+					k = ConvertHexadecimalToDecimal((Mid(EventRecords(i), 26, 4)))
 				End If
 
 			Next
@@ -182,11 +182,11 @@ Partial Public Class frmHandHeld
 		Dim readdataAry As New List(Of String)
 
 		Dim i As Integer = 0
-		While Not i > list.Count - 1
+		While Not i > EventRecords.Count - 1
 			' blockName is a String compared with an Integer, so it is converted implicitly and
 			' must be numeric.
-			If CInt(ConvertHexadecimalToDecimal((Mid(list(i), 26, 4)))) = blockName Then
-				readdataAry.Add(list(i))
+			If CInt(ConvertHexadecimalToDecimal((Mid(EventRecords(i), 26, 4)))) = blockName Then
+				readdataAry.Add(EventRecords(i))
 			End If
 
 			i = i + 1
@@ -202,10 +202,10 @@ Partial Public Class frmHandHeld
 		Dim j As Integer
 		For j = 0 To readdataAry.Count - 1
 			Dim HD_PV, HD_Emm As Double
-			Dim c As String
+			Dim shownTemp As String
 			Dim min As String
+			Dim hr As String
 			Dim sec As String
-			Dim miliSec As String
 			Dim bDecSec As String
 			Dim _bdate As String
 			Dim _bmonth As String
@@ -215,22 +215,22 @@ Partial Public Class frmHandHeld
 			HD_PV = ConvertHexadecimalToDecimal(Mid(readdataAry(j), 6, 4)) - 273
 			' Characters 10 to 13 in hex, divided by 1000. For example, "03B6" = 950 gives 0.95.
 			HD_Emm = ConvertHexadecimalToDecimal(Mid(readdataAry(j), 10, 4)) / 1000
-			c = 0
+			shownTemp = 0
 			' A reading of 0 or below, or a set Flag_PortErr_PyrometerErrCode, leaves the
 			' temperature shown as 0.
 			If Val(HD_PV) > 0 Then
 				If Not Flag_PortErr_PyrometerErrCode Then
 					If Unit_Array(DevIndx) = deg + Unit_F Then
-						c = CInt(HD_PV * (9 / 5) + 32)
+						shownTemp = CInt(HD_PV * (9 / 5) + 32)
 					Else
-						c = CDbl(HD_PV)
+						shownTemp = CDbl(HD_PV)
 					End If
 				End If
 			End If
 
-			sec = Mid(readdataAry(j), 14, 2)
+			hr = Mid(readdataAry(j), 14, 2)
 			min = Mid(readdataAry(j), 16, 2)
-			miliSec = Mid(readdataAry(j), 24, 2)
+			sec = Mid(readdataAry(j), 24, 2)
 			Debug.Print(Mid(readdataAry(j), 30, 4))
 			bDecSec = ConvertHexadecimalToDecimal(Mid(readdataAry(j), 30, 4))
 			Debug.Print(bDecSec)
@@ -238,7 +238,7 @@ Partial Public Class frmHandHeld
 			_bmonth = Mid(readdataAry(j), 20, 2)
 			_byear = Mid(readdataAry(j), 22, 2)
 
-			Dim dtb As New DateTime(CInt("20" & _byear), CInt(_bmonth), CInt(_bdate), CInt(sec), CInt(min), CInt(miliSec), CInt(bDecSec))
+			Dim dtb As New DateTime(CInt("20" & _byear), CInt(_bmonth), CInt(_bdate), CInt(hr), CInt(min), CInt(sec), CInt(bDecSec))
 
 
 			Dim Day As String = dtb.ToString("dd/MM/yyyy")
@@ -248,9 +248,9 @@ Partial Public Class frmHandHeld
 			' Fields are joined with "*" in the order number, date, time, temperature, emissivity.
 			' The table and the graph split on "*" and rely on this order. The graph copy keeps
 			' milliseconds in the time.
-			readTempArray.Add(CStr(j + 1) & "*" & Day & "*" & time & "*" & c & "*" & CStr(HD_Emm) & "*")
+			readTempArray.Add(CStr(j + 1) & "*" & Day & "*" & time & "*" & shownTemp & "*" & CStr(HD_Emm) & "*")
 
-			readTempArrayGraph.Add(CStr(j + 1) & "*" & Day & "*" & timeforgraph & "*" & c & "*" & CStr(HD_Emm) & ",")
+			readTempArrayGraph.Add(CStr(j + 1) & "*" & Day & "*" & timeforgraph & "*" & shownTemp & "*" & CStr(HD_Emm) & ",")
 
 		Next
 

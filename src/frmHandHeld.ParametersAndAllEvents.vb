@@ -577,17 +577,17 @@ Partial Public Class frmHandHeld
 
             ProgressBar1.Step = 0
             For res As Integer = 0 To no - 1
-                list1.Add(Read_Segment_rev11(cmd_ReadSegment31, res, 19200, DeviceAdd, ComPort))
+                AllEventRecords.Add(Read_Segment_rev11(cmd_ReadSegment31, res, 19200, DeviceAdd, ComPort))
             Next
 
             Dim BlockDataSegment_Array As New ArrayList
             Dim BlockDataUserSegment_Array As New ArrayList
 
             Dim LastBlockNo As Integer
-            If list1.Count > 1 Then
-                If ConvertHexadecimalToDecimal(Mid(list1(list1.Count - 1), 26, 4)) > 0 Then
+            If AllEventRecords.Count > 1 Then
+                If ConvertHexadecimalToDecimal(Mid(AllEventRecords(AllEventRecords.Count - 1), 26, 4)) > 0 Then
 
-                    LastBlockNo = ConvertHexadecimalToDecimal(Mid(list1(list1.Count - 1), 26, 4))
+                    LastBlockNo = ConvertHexadecimalToDecimal(Mid(AllEventRecords(AllEventRecords.Count - 1), 26, 4))
 
 
                 End If
@@ -604,18 +604,18 @@ Partial Public Class frmHandHeld
     End Sub
     Private Sub readBlockWiseAll()
         Dim tempDeg As Double
-        Dim hex As String
-        Dim realtemp As Double
+        Dim shownTemp As String
+        Dim emissivity As Double
         Dim i As Integer
 
-        Dim sec As String
-        Dim min As String
         Dim hr As String
-        Dim eveIndx As String
-        Dim tempTime As String
+        Dim min As String
+        Dim sec As String
+        Dim decSec As String
+        Dim year As String
+        Dim blockNo As String
         Dim day As String
         Dim month As String
-        Dim year As String
 
         ' Only readTempArray is cleared. readTempArrayGraph keeps its earlier entries and grows
         ' with every read.
@@ -626,34 +626,34 @@ Partial Public Class frmHandHeld
         ' Each record is read by 1-based character position. Positions 6–9 hold hex minus 273
         ' (e.g. "04E2" = 1250 → 977). Positions 10–13 hold hex ÷ 1000. Positions 14 through 25 are
         ' two-character decimal fields. Positions 26–29 and 30–33 are hex.
-        For i = 0 To list1.Count - 1
+        For i = 0 To AllEventRecords.Count - 1
 
-            tempDeg = ConvertHexadecimalToDecimal(Mid(list1(i), 6, 4)) - 273
-            realtemp = ConvertHexadecimalToDecimal(Mid(list1(i), 10, 4)) / 1000
+            tempDeg = ConvertHexadecimalToDecimal(Mid(AllEventRecords(i), 6, 4)) - 273
+            emissivity = ConvertHexadecimalToDecimal(Mid(AllEventRecords(i), 10, 4)) / 1000
 
-            hex = "0"
+            shownTemp = "0"
             ' Temperatures at or below 0 are listed as "0".
-            If Val(tempDeg) > 0 Then hex = tempDeg
+            If Val(tempDeg) > 0 Then shownTemp = tempDeg
 
-            sec = Mid(list1(i), 14, 2)
-            min = Mid(list1(i), 16, 2)
-            hr = Mid(list1(i), 24, 2)
-            eveIndx = ConvertHexadecimalToDecimal(Mid(list1(i), 30, 4))
-            day = ConvertHexadecimalToDecimal(Mid(list1(i), 26, 4))
+            hr = Mid(AllEventRecords(i), 14, 2)
+            min = Mid(AllEventRecords(i), 16, 2)
+            sec = Mid(AllEventRecords(i), 24, 2)
+            decSec = ConvertHexadecimalToDecimal(Mid(AllEventRecords(i), 30, 4))
+            blockNo = ConvertHexadecimalToDecimal(Mid(AllEventRecords(i), 26, 4))
 
-            month = Mid(list1(i), 18, 2)
-            year = Mid(list1(i), 20, 2)
-            tempTime = Mid(list1(i), 22, 2)
+            day = Mid(AllEventRecords(i), 18, 2)
+            month = Mid(AllEventRecords(i), 20, 2)
+            year = Mid(AllEventRecords(i), 22, 2)
 
             ' Comparing a string with a number converts the string. Non-numeric text throws
             ' InvalidCastException. When either field is 0, the date and time are written as 0.
-            If year > 0 And month > 0 Then
+            If month > 0 And day > 0 Then
 
                 ' The arguments fill year, month, day, hour, minute, second and millisecond in
                 ' that order. The year is the two characters at 22–23 prefixed with "20". Any
                 ' value out of range throws ArgumentOutOfRangeException, which nothing here
                 ' catches.
-                Dim dateAndTime As DateTime = New DateTime(CInt("20" & tempTime), CInt(year), CInt(month), CInt(sec), CInt(min), CInt(hr), CInt(eveIndx))
+                Dim dateAndTime As DateTime = New DateTime(CInt("20" & year), CInt(month), CInt(day), CInt(hr), CInt(min), CInt(sec), CInt(decSec))
                 Dim date1 As String = dateAndTime.ToString("dd/MM/yyyy")
                 ' "HH" is the 24-hour clock. The "/" in the date format becomes the current
                 ' culture's date separator.
@@ -662,11 +662,11 @@ Partial Public Class frmHandHeld
 
                 ' Fields are joined with "*". The trailing "*" makes Split return an empty seventh
                 ' element, so arr(0) to arr(5) are the fields.
-                readTempArray.Add((i + 1) & "*" & date1 & "*" & time & "*" & hex & "*" & realtemp & "*" & day & "*")
-                readTempArrayGraph.Add((i + 1) & "*" & date1 & "*" & timeGraph & "*" & hex & "*" & realtemp & "*" & day & "*")
+                readTempArray.Add((i + 1) & "*" & date1 & "*" & time & "*" & shownTemp & "*" & emissivity & "*" & blockNo & "*")
+                readTempArrayGraph.Add((i + 1) & "*" & date1 & "*" & timeGraph & "*" & shownTemp & "*" & emissivity & "*" & blockNo & "*")
             Else
-                readTempArray.Add((i + 1) & "*" & 0 & "*" & 0 & "*" & 0 & "*" & realtemp & "*" & day & "*")
-                readTempArrayGraph.Add((i + 1) & "*" & 0 & "*" & 0 & "*" & 0 & "*" & realtemp & "*" & day & "*")
+                readTempArray.Add((i + 1) & "*" & 0 & "*" & 0 & "*" & 0 & "*" & emissivity & "*" & blockNo & "*")
+                readTempArrayGraph.Add((i + 1) & "*" & 0 & "*" & 0 & "*" & 0 & "*" & emissivity & "*" & blockNo & "*")
             End If
 
 
