@@ -33,7 +33,7 @@ Partial Public Class frmHandHeld
 		' NoOfEvents_Array(0) sets how many segments are read, as indexes 0 to N-1 at 19200 baud.
 		' Each reply is appended to EventRecords, which readBlockWise later filters by block.
 		For res As Integer = 0 To CInt(NoOfEvents_Array(0)) - 1
-			Dim outstring As String = Read_Segment_rev11(cmd_ReadSegment31, res, 19200, DeviceAdd, ComPort)
+			Dim outstring As String = Read_Segment_rev11(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort)
 			ProgressBar1.PerformStep()
 			Dim progressPercent As Integer = CInt(Fix((res + 1) / ProgressBar1.Maximum * 100))
 			Using progressGraphics As Graphics = ProgressBar1.CreateGraphics(), progressFont As New System.Drawing.Font("Arial", CType(8.25, Single), System.Drawing.FontStyle.Regular)
@@ -459,15 +459,15 @@ Partial Public Class frmHandHeld
 		Dim lngStxPos As Integer
 		Dim strRecdData As String
 
-		If Mid(strRecdStr, 1, 1) = Chr(2) Then
+		If Mid(strRecdStr, 1, 1) = Chr(strSTX) Then
 			Try
 				' A valid frame ends in ETX followed by exactly two checksum characters, so ETX
 				' must sit third from the end: STX, data, ETX, c1, c2.
-				If Mid(strRecdStr, Len(strRecdStr) - 2, 1) = Chr(3) Then
-					FindEtxPos = InStr(strRecdStr, Chr(3))
-					lngStxPos = InStr(strRecdStr, Chr(2))
+				If Mid(strRecdStr, Len(strRecdStr) - 2, 1) = Chr(strETX) Then
+					FindEtxPos = InStr(strRecdStr, Chr(strETX))
+					lngStxPos = InStr(strRecdStr, Chr(strSTX))
 					strRecdData = Mid(strRecdStr, lngStxPos + 1, FindEtxPos - 2)
-					If Mid(strRecdData, 1, 1) = Chr(2) Then
+					If Mid(strRecdData, 1, 1) = Chr(strSTX) Then
 						strRecdData = Mid(strRecdData, 2, Len(strRecdData))
 					End If
 					Dim hexData As String = HexString(strRecdData)
@@ -481,7 +481,7 @@ Partial Public Class frmHandHeld
 						CheckMeterReceivedData = False
 					End If
 				Else
-					If Mid(strRecdStr, 1, 1) = Chr(15) Then
+					If Mid(strRecdStr, 1, 1) = Chr(strNAK) Then
 						CheckMeterReceivedData = False
 					End If
 				End If
@@ -501,7 +501,7 @@ Partial Public Class frmHandHeld
 		strNAK = &HF
 
 		' True only when the first character is ACK, Chr(6). An empty reply gives False.
-		If Mid(strRecdStr, 1, 1) = Chr(6) Then
+		If Mid(strRecdStr, 1, 1) = Chr(strACK) Then
 			CheckAcknowledgement = True
 		Else
 			CheckAcknowledgement = False

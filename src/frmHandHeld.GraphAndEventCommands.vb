@@ -84,7 +84,7 @@ Partial Public Class frmHandHeld
 
         OfflinePane.Title.Text = ""
         OfflinePane.XAxis.Title.Text = ""
-        OfflinePane.YAxis.Title.Text = "Temperature/°C"
+        OfflinePane.YAxis.Title.Text = Offline_GraphYTile_C
         OfflinePane.YAxis.Title.FontSpec.Angle = 180
         OfflinePane.YAxis.Title.FontSpec.Family = "Microsoft Sans Serif"
         OfflinePane.YAxis.Title.FontSpec.IsBold = False

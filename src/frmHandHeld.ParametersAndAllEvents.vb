@@ -24,7 +24,7 @@ Partial Public Class frmHandHeld
         ' store Tmin and Tmax in segment buffer in Array 
 
 
-        Read_Segment_rev1(cmd_ReadSegment1, "02", 19200, DeviceAdd, ComPort)
+        Read_Segment_rev1(cmd_ReadSegment1, "02", BaudRate, DeviceAdd, ComPort)
         Check_PortError_and_PyrometerErrorCode()
         'If no port and device error found
 
@@ -516,7 +516,7 @@ Partial Public Class frmHandHeld
 
             ' Reads from the device at position strindx in ConnectedAddArrayList. An index outside
             ' the list throws ArgumentOutOfRangeException, which is caught below.
-            Read_Segment_rev1(cmd_ReadSegment0_IntenalTemp, "01", 19200, ConnectedAddArrayList(strindx), ComPort)
+            Read_Segment_rev1(cmd_ReadSegment0_IntenalTemp, Items, BaudRate, ConnectedAddArrayList(strindx), ComPort)
             Check_PortError_and_PyrometerErrorCode()
             'If no port and device error found
 
@@ -564,7 +564,7 @@ Partial Public Class frmHandHeld
         Dim no As Integer
         ProgressBar1.Visible = True
         ' Segment 30 returns the number of logged events in Data_Array(0).
-        Read_Segment_rev1(cmd_ReadSegment30, "01", 19200, DeviceAdd, ComPort)
+        Read_Segment_rev1(cmd_ReadSegment30, Items, BaudRate, DeviceAdd, ComPort)
         If Data_Array.Count > 0 Then
             NoOfEvents_Array.Add(Data_Array(0))
             no = NoOfEvents_Array(0)
@@ -577,7 +577,7 @@ Partial Public Class frmHandHeld
 
             ProgressBar1.Step = 0
             For res As Integer = 0 To no - 1
-                AllEventRecords.Add(Read_Segment_rev11(cmd_ReadSegment31, res, 19200, DeviceAdd, ComPort))
+                AllEventRecords.Add(Read_Segment_rev11(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort))
             Next
 
             Dim BlockDataSegment_Array As New ArrayList
