@@ -28,15 +28,13 @@ Partial Public Class frmHandHeld
 		' Step is 0, so PerformStep does not move the bar. Value is set to res + 1 after drawing,
 		' and the drawn percentage counts the record just read: after the fifth of 10, 50% is drawn.
 		ProgressBar1.Step = 0
-		Dim readdataAry As New ArrayList
-		Dim ListofBlockNo As New ArrayList
 		' NoOfEvents_Array(0) sets how many segments are read, as indexes 0 to N-1 at 19200 baud.
 		' Each reply is appended to EventRecords, which readBlockWise later filters by block.
 		For res As Integer = 0 To CInt(NoOfEvents_Array(0)) - 1
 			Dim outstring As String = Read_Segment_rev11(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort)
 			ProgressBar1.PerformStep()
 			Dim progressPercent As Integer = CInt(Fix((res + 1) / ProgressBar1.Maximum * 100))
-			Using progressGraphics As Graphics = ProgressBar1.CreateGraphics(), progressFont As New System.Drawing.Font("Arial", CType(8.25, Single), System.Drawing.FontStyle.Regular)
+			Using progressGraphics As Graphics = ProgressBar1.CreateGraphics(), progressFont As New System.Drawing.Font("Arial", 8.25F, System.Drawing.FontStyle.Regular)
 				progressGraphics.DrawString(progressPercent.ToString() + "%", progressFont, System.Drawing.Brushes.Black, New PointF(ProgressBar1.Width / 2 - 10, ProgressBar1.Height / 2 - 7))
 			End Using
 			ProgressBar1.Value = res + 1
@@ -61,7 +59,6 @@ Partial Public Class frmHandHeld
 		readtable.Columns.Add("End Time", System.Type.GetType("System.String"))
 		readtable.Columns.Add("No Of Events", System.Type.GetType("System.String"))
 
-		Dim block_number As String = "List"
 		Dim k As Integer
 		k = 1
 		' The first block is the first record's, which need not be block 1.
@@ -223,7 +220,7 @@ Partial Public Class frmHandHeld
 					If Unit_Array(DevIndx) = deg + Unit_F Then
 						shownTemp = CInt(HD_PV * (9 / 5) + 32)
 					Else
-						shownTemp = CDbl(HD_PV)
+						shownTemp = HD_PV
 					End If
 				End If
 			End If

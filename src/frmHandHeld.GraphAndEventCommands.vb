@@ -46,28 +46,22 @@ Partial Public Class frmHandHeld
     ''' </summary>
     Public Function HexString(ByVal EvalString) As String
 
-        Dim length, i, j As Integer
-        Dim strReturn As String = ""
+        Dim length, i As Integer
         Dim HexHold As String
 
 
         ' This is reset so the sum covers only this string.
         totstrvalue = 0
-        Dim Result3 As String
-        Result3 = 0
         EvalString = Trim(EvalString)
         length = Len(EvalString)
         For i = 1 To length
             HexHold = Hex(Asc(Mid(EvalString, i, 1)))
-            strReturn = strReturn & " " & Hex(Asc(Mid(EvalString, i, 1)))
             totstrvalue = totstrvalue + CheckSum(HexHold)
 
         Next
         length = 0
         i = 0
-        strReturn = Nothing
         HexHold = Nothing
-        Result3 = Nothing
 
 
     End Function

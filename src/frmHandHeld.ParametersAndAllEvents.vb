@@ -282,11 +282,8 @@ Partial Public Class frmHandHeld
 
     End Sub
     Private Function Get_Index_Value_From_tCL() As Integer
-        Dim tcl_IndexVal As Integer
         ' Returns −1 when nothing is selected.
-        tcl_IndexVal = cmb_tCL1.SelectedIndex
-
-        Return tcl_IndexVal
+        Return cmb_tCL1.SelectedIndex
     End Function
     Private Function Get_Index_Value_From_ResponseTime_SingleColour() As Integer
         Dim RT_IndexVal As Integer
@@ -580,8 +577,6 @@ Partial Public Class frmHandHeld
                 AllEventRecords.Add(Read_Segment_rev11(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort))
             Next
 
-            Dim BlockDataSegment_Array As New ArrayList
-            Dim BlockDataUserSegment_Array As New ArrayList
 
             Dim LastBlockNo As Integer
             If AllEventRecords.Count > 1 Then
