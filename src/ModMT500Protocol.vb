@@ -207,18 +207,18 @@ Module ModMT500Protocol
     ''' = 31. An empty string gives "0", and a non-hex character counts as 0. The sum is a Double,
     ''' so results above 2^53 are no longer exact.
     ''' </summary>
-    Public Function ConvertHexadecimalToDecimal(ByVal BinVal As String) As String
+    Public Function ConvertHexadecimalToDecimal(ByVal strHexVal As String) As String
         Dim dblDecVal As Double
-        Dim strHex As Double
+        Dim dblDigitVal As Double
         Dim j As Integer
-        Dim intLen As Integer = Len(BinVal)
+        Dim intLen As Integer = Len(strHexVal)
         For j = 0 To intLen - 1
-            strHex = HexToNo(Mid(BinVal, intLen - j, 1))
-            dblDecVal = dblDecVal + strHex * Math.Pow(16, j)
+            dblDigitVal = HexToNo(Mid(strHexVal, intLen - j, 1))
+            dblDecVal = dblDecVal + dblDigitVal * Math.Pow(16, j)
         Next
         ConvertHexadecimalToDecimal = dblDecVal
         dblDecVal = Nothing
-        strHex = Nothing
+        dblDigitVal = Nothing
         j = Nothing
         intLen = Nothing
     End Function

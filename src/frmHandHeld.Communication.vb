@@ -158,7 +158,7 @@ Partial Public Class frmHandHeld
     End Sub
 
     ''' <summary>Reads the event record at intIndex of segment strCmd and returns the checked reply, or "".</summary>
-    Private Function Read_Segment_rev11(ByVal strCmd As String, ByVal intIndex As Integer, ByVal intBaud As Integer, ByVal strAddress As String, ByVal Port As SerialPort) As String
+    Private Function Read_Event_Record(ByVal strCmd As String, ByVal intIndex As Integer, ByVal intBaud As Integer, ByVal strAddress As String, ByVal Port As SerialPort) As String
         Return Send_Command("RD" & strCmd & HexWord(intIndex), intBaud, strAddress, Port)
     End Function
 

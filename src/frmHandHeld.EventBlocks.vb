@@ -31,7 +31,7 @@ Partial Public Class frmHandHeld
 		' NoOfEvents_Array(0) sets how many segments are read, as indexes 0 to N-1 at 19200 baud.
 		' Each reply is appended to EventRecords, which readBlockWise later filters by block.
 		For res As Integer = 0 To CInt(NoOfEvents_Array(0)) - 1
-			Dim outstring As String = Read_Segment_rev11(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort)
+			Dim outstring As String = Read_Event_Record(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort)
 			ProgressBar1.PerformStep()
 			Dim progressPercent As Integer = CInt(Fix((res + 1) / ProgressBar1.Maximum * 100))
 			Using progressGraphics As Graphics = ProgressBar1.CreateGraphics(), progressFont As New System.Drawing.Font("Arial", 8.25F, System.Drawing.FontStyle.Regular)

@@ -574,7 +574,7 @@ Partial Public Class frmHandHeld
 
             ProgressBar1.Step = 0
             For res As Integer = 0 To no - 1
-                AllEventRecords.Add(Read_Segment_rev11(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort))
+                AllEventRecords.Add(Read_Event_Record(cmd_ReadSegment31, res, BaudRate, DeviceAdd, ComPort))
             Next
 
 
