@@ -45,7 +45,7 @@ Partial Public Class frmHandHeld
 		Dim readtable As DataTable
 		Dim blockNo As Integer
 		' Characters 26 to 29 of the last record, read as hex, give blockNo. A value of 0 or less
-		' leaves blockNo at 0, so the While loop is skipped and the table stays empty. The list
+		' leaves blockNo at 0, so the If below is skipped and the table stays empty. The list
 		' must hold at least one record or this index fails.
 		If ConvertHexadecimalToDecimal((Mid(EventRecords(EventRecords.Count - 1), 26, 4))) > 0 Then
 			blockNo = ConvertHexadecimalToDecimal((Mid(EventRecords(EventRecords.Count - 1), 26, 4)))
@@ -63,7 +63,7 @@ Partial Public Class frmHandHeld
 		k = 1
 		' The first block is the first record's, which need not be block 1.
 		If blockNo > 0 Then k = ConvertHexadecimalToDecimal((Mid(EventRecords(0), 26, 4)))
-		While k <= blockNo And readtable.Rows.Count = 0
+		If k <= blockNo Then
 			Dim row2 As List(Of String) = New List(Of String)
 			readtable.Rows.Add()
 			For i As Integer = 0 To EventRecords.Count - 1
@@ -147,7 +147,7 @@ Partial Public Class frmHandHeld
 			Next
 
 
-		End While
+		End If
 
 		Label5.Visible = True
 		Label5.Text = "Double Click On block No to see Individual Block Data"
