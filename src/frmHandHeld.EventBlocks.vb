@@ -376,8 +376,8 @@ Partial Public Class frmHandHeld
 				For Each datarow As DataGridViewRow In DataGridView1.Rows
 
 
-					' The last grid row is never copied into the export.
-					If cont < DataGridView1.Rows.Count - 1 Then
+					' Every grid row is copied into the export.
+					If cont < DataGridView1.Rows.Count Then
 						RecordView.Rows.Add()
 						For Each datacell As DataGridViewCell In datarow.Cells
 							RecordView.Rows(RecordView.Rows.Count - 1).Item(datacell.ColumnIndex) = datacell.Value.ToString

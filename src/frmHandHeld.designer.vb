@@ -767,6 +767,7 @@ Partial Class frmHandHeld
         '
         'DataGridView1
         '
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.AllowUserToResizeColumns = False
         DataGridViewCellStyle7.BackColor = System.Drawing.Color.LightSteelBlue
         DataGridViewCellStyle7.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -804,6 +805,7 @@ Partial Class frmHandHeld
         '
         'DataGridView2
         '
+        Me.DataGridView2.AllowUserToAddRows = False
         Me.DataGridView2.AllowUserToResizeColumns = False
         DataGridViewCellStyle24.BackColor = System.Drawing.Color.LightSteelBlue
         DataGridViewCellStyle24.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

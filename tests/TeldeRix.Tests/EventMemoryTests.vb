@@ -51,6 +51,11 @@ Public Class EventMemoryTests
                 Assert.True(.DataGridView1.Visible And Not .zg_recordview.Visible)
                 .rdShowData.PerformClick()
                 Assert.True(.DataGridView2.Visible And Not .DataGridView1.Visible)
+                ' A double-click's second click lands on the detail grid's last row; later blocks keep all their events.
+                .DataGridView1.CurrentCell = .DataGridView1.Rows(.DataGridView1.Rows.Count - 1).Cells(0)
+                .DataGridView2.CurrentCell = .DataGridView2.Rows(0).Cells(0)
+                Rig.Raise(.DataGridView2, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+                Assert.Equal({"1|25/03/2026|09:15:00|1494|0.95", "2|25/03/2026|09:15:01|1553|0.95", "3|25/03/2026|09:15:02|1600|0.95"}, Rows(.DataGridView1))
             End With
         End Using
     End Sub
