@@ -372,20 +372,15 @@ Partial Public Class frmHandHeld
 					RecordView.Columns.Add(DatagridCol.HeaderText, DatagridCol.ValueType)
 
 				Next
-				Dim cont As Integer = 0
 				For Each datarow As DataGridViewRow In DataGridView1.Rows
 
 
-					' Every grid row is copied into the export.
-					If cont < DataGridView1.Rows.Count Then
-						RecordView.Rows.Add()
-						For Each datacell As DataGridViewCell In datarow.Cells
-							RecordView.Rows(RecordView.Rows.Count - 1).Item(datacell.ColumnIndex) = datacell.Value.ToString
+					RecordView.Rows.Add()
+					For Each datacell As DataGridViewCell In datarow.Cells
+						RecordView.Rows(RecordView.Rows.Count - 1).Item(datacell.ColumnIndex) = datacell.Value.ToString
 
 
-						Next
-					End If
-					cont += 1
+					Next
 
 				Next
 

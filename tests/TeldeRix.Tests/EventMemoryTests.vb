@@ -10,9 +10,9 @@ Public Class EventMemoryTests
         "event 3 03.04.2026 14:02:11.125 1030 0.880" & vbLf
     Private Const TwoBlocks As String = OneBlock & Block3
 
-    ''' <summary>The grid's rows, but for the empty row for new entries, each as its cells joined by "|".</summary>
+    ''' <summary>The grid's rows, each as its cells joined by "|".</summary>
     Private Shared Function Rows(ByVal grid As DataGridView) As String()
-        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))).ToArray()
+        Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))).ToArray()
     End Function
 
     Private Shared Sub ShowBlock(ByVal form As TeldeRix.frmHandHeld, ByVal row As Integer)
